@@ -36,9 +36,12 @@ Public Class Form3
 
         Dim nim, i, k As Object
         nim = fc.Count()
+        For Each objFile In fc
+            If Not objFile.Name Like "[1-9]*.png" Or objFile.Name Like "*[!0-9]*.png" Then nim = nim - 1
+        Next
         i = 1
         k = 1
-        ' Every file in the folder counts toward nim; k tries 1.png, 2.png and so on until nim
+        ' Only the numbered pictures count toward nim; k tries 1.png, 2.png and so on until nim
         ' pictures are added. With only 1.png and 3.png, k stops after 3.
         Do While i <= nim
 

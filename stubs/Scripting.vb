@@ -6,12 +6,12 @@ Namespace Scripting
     Public Class FileSystemObject
 
         Public Function GetFolder(path As String) As Folder
-            Return New Folder With {.Files = New List(Of String)(IO.Directory.GetFiles(path))}
+            Return New Folder With {.Files = New List(Of IO.FileInfo)(New IO.DirectoryInfo(path).GetFiles())}
         End Function
     End Class
 
     Public Class Folder
         ' Every file in the folder, whatever its kind.
-        Public Files As List(Of String)
+        Public Files As List(Of IO.FileInfo)
     End Class
 End Namespace

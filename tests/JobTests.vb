@@ -71,17 +71,24 @@ Public Class JobTests
             End Using
             pictures.Add(BitConverter.ToString(IO.File.ReadAllBytes(IO.Path.Combine(folder, n & ".png"))).Replace("-", ""))
         Next
-        Forms.Form1.stestCaseName = folder
+        ' A note beside the pictures is no picture.
+        IO.File.WriteAllText(IO.Path.Combine(folder, "notes.txt"), "Steps")
 
-        Forms.Form3.Show()
-        Dim waited As Stopwatch = Stopwatch.StartNew()
-        Do While Forms.Form3.ProgressBar1.Value < 99 AndAlso waited.ElapsedMilliseconds < 20000
-            Application.DoEvents()
-        Loop
-
+        Finish(folder)
         Assert.Equal(99, Forms.Form3.ProgressBar1.Value)
         Dim document As String = IO.File.ReadAllText(folder & ".doc")
         Assert.StartsWith("{\rtf1", document)
         Assert.InRange(document.IndexOf(pictures(0)), 0, document.IndexOf(pictures(1)) - 1)
+    End Sub
+
+    ' Finish as Form1 calls it: Form3's Activated builds the document, the progress bar then above 91.
+    Private Shared Sub Finish(folder As String)
+        Forms.Form3 = Nothing
+        Forms.Form1.stestCaseName = folder
+        Forms.Form3.Show()
+        Dim waited As Stopwatch = Stopwatch.StartNew()
+        Do While Forms.Form3.ProgressBar1.Value = 91 AndAlso waited.ElapsedMilliseconds < 20000
+            Application.DoEvents()
+        Loop
     End Sub
 End Class
