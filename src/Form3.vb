@@ -5,7 +5,7 @@ Public Class Form3
     ''' </summary>
     Private Sub Form3_Activated(sender As System.Object, e As System.EventArgs) Handles MyBase.Activated
         ' Any failure, such as a missing folder or Word, is skipped and the remaining steps still
-        ' run.
+        ' run; the form then shows the failure in place of completion.
         On Error Resume Next
         Dim WordApp As Object
         Dim objTargetDoc As Object
@@ -69,7 +69,11 @@ Public Class Form3
 
         objTargetDoc.close()
         WordApp.Quit()
-        Me.ProgressBar1.Value = 99
+        If Err.Number = 0 Then
+            Me.ProgressBar1.Value = 99
+        Else
+            Me.Label1.Text = "Creation Of Test Case Failed !!"
+        End If
         Me.ProgressBar1.Refresh()
 
 

@@ -79,6 +79,11 @@ Public Class JobTests
         Dim document As String = IO.File.ReadAllText(folder & ".doc")
         Assert.StartsWith("{\rtf1", document)
         Assert.InRange(document.IndexOf(pictures(0)), 0, document.IndexOf(pictures(1)) - 1)
+
+        ' Without its folder the form shows the failure, not completion.
+        Finish(folder & "-missing")
+        Assert.Equal(95, Forms.Form3.ProgressBar1.Value)
+        Assert.DoesNotContain("Please Wait", Forms.Form3.Label1.Text)
     End Sub
 
     ' Finish as Form1 calls it: Form3's Activated builds the document, the progress bar then above 91.
