@@ -34,16 +34,16 @@ Public Class Form3
         ' Reading File in Root
         fc = F.Files
 
-        Dim nim, i, k As Object
-        nim = fc.Count()
+        Dim nImages, i, k As Object
+        nImages = fc.Count()
         For Each objFile In fc
-            If Not objFile.Name Like "[1-9]*.png" Or objFile.Name Like "*[!0-9]*.png" Then nim = nim - 1
+            If Not objFile.Name Like "[1-9]*.png" Or objFile.Name Like "*[!0-9]*.png" Then nImages = nImages - 1
         Next
         i = 1
         k = 1
-        ' Only the numbered pictures count toward nim; k tries 1.png, 2.png and so on until nim
-        ' pictures are added. With only 1.png and 3.png, k stops after 3.
-        Do While i <= nim
+        ' Only the numbered pictures count toward nImages; k tries 1.png, 2.png and so on until
+        ' nImages pictures are added. With only 1.png and 3.png, k stops after 3.
+        Do While i <= nImages
 
 
             If System.IO.File.Exists(Form1.stestCaseName & "\" & k & ".png") = True Then
